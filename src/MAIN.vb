@@ -237,6 +237,8 @@ Public Class MAIN
     ''' <remarks></remarks>
     Private Sub readSet()
         If HList.Items.Count > 0 Then
+            ' The adapter goes first: choosing it shows its own settings, which the profile then replaces.
+            Adapters.Text = HList.Items.Item(HList.FocusedItem.Index).SubItems(6).Text
             PlaceName.Text = HList.Items.Item(HList.FocusedItem.Index).Text
             IPAddress.Text = HList.Items.Item(HList.FocusedItem.Index).SubItems(1).Text
             ' Only the IP column carries the DHCP marker. The DNS and adapter columns are loaded
@@ -255,7 +257,6 @@ Public Class MAIN
             End If
             PreferredDNS.Text = HList.Items.Item(HList.FocusedItem.Index).SubItems(4).Text
             StandbyDNS.Text = HList.Items.Item(HList.FocusedItem.Index).SubItems(5).Text
-            Adapters.Text = HList.Items.Item(HList.FocusedItem.Index).SubItems(6).Text
         End If
     End Sub
 
