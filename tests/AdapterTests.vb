@@ -5,13 +5,11 @@ Public Class AdapterTests
         Using form = StartForm()
             Dim adapters = Ctl(Of ComboBox)(form, "Adapters")
             adapters.SelectedIndex = 0
-            Assert.Equal({"192.0.2.10", "255.255.255.0", "192.0.2.1", "198.51.100.1", "198.51.100.2"},
-                         {Box(form, "IPAddress"), Box(form, "SubnetMark"), Box(form, "DefaultGateway"), Box(form, "PreferredDNS"), Box(form, "StandbyDNS")})
+            Assert.Equal({"192.0.2.10", "255.255.255.0", "192.0.2.1", "198.51.100.1", "198.51.100.2"}, Shown(form))
             Assert.False(Ctl(Of CheckBox)(form, "DHCPIP").Checked)
             ' WLAN has no gateway and a single DNS server.
             adapters.SelectedIndex = 1
-            Assert.Equal({"198.51.100.20", "255.255.255.128", "", "198.51.100.3", ""},
-                         {Box(form, "IPAddress"), Box(form, "SubnetMark"), Box(form, "DefaultGateway"), Box(form, "PreferredDNS"), Box(form, "StandbyDNS")})
+            Assert.Equal({"198.51.100.20", "255.255.255.128", "", "198.51.100.3", ""}, Shown(form))
             Assert.True(Ctl(Of CheckBox)(form, "DHCPIP").Checked)
         End Using
     End Sub
@@ -34,11 +32,7 @@ Public Class AdapterTests
         Using form = StartForm()
             Ctl(Of ComboBox)(form, "Adapters").SelectedIndex = 1
             Ctl(Of CheckBox)(form, "DHCPIP").Checked = False
-            Ctl(Of TextBox)(form, "IPAddress").Text = "192.0.2.77"
-            Ctl(Of TextBox)(form, "SubnetMark").Text = "255.255.255.192"
-            Ctl(Of TextBox)(form, "DefaultGateway").Text = "192.0.2.65"
-            Ctl(Of TextBox)(form, "PreferredDNS").Text = "198.51.100.7"
-            Ctl(Of TextBox)(form, "StandbyDNS").Text = "198.51.100.8"
+            Fill(form, "", "192.0.2.77", "255.255.255.192", "192.0.2.65", "198.51.100.7", "198.51.100.8")
             Assert.Equal({"设置完成"}, Messages(Sub() Ctl(Of Button)(form, "Apply").PerformClick()))
         End Using
         Assert.Equal({"192.0.2.77", "255.255.255.192", "192.0.2.65", "198.51.100.7", "198.51.100.8", "False"}, Current("WLAN"))

@@ -3,15 +3,6 @@ Public Class ProfileTests
         Return list.Items(index).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(7).Select(Function(s) s.Text).ToArray()
     End Function
 
-    Private Shared Sub Fill(ByVal form As Form, ByVal name As String, ByVal ip As String, ByVal mask As String, ByVal gateway As String, ByVal dns1 As String, ByVal dns2 As String)
-        Ctl(Of TextBox)(form, "PlaceName").Text = name
-        Ctl(Of TextBox)(form, "IPAddress").Text = ip
-        Ctl(Of TextBox)(form, "SubnetMark").Text = mask
-        Ctl(Of TextBox)(form, "DefaultGateway").Text = gateway
-        Ctl(Of TextBox)(form, "PreferredDNS").Text = dns1
-        Ctl(Of TextBox)(form, "StandbyDNS").Text = dns2
-    End Sub
-
     ''' <summary>Adds a static profile on LAN and a DHCP profile on WLAN, as a user does.</summary>
     Private Shared Function TwoProfiles() As MAIN
         WriteAdapters()
@@ -90,8 +81,8 @@ Public Class ProfileTests
             Dim list = Ctl(Of ListView)(form, "HList")
             ' The office profile on LAN, while WLAN is chosen.
             ClickRow(list, 0)
-            Assert.Equal({"office", "192.0.2.50", "255.255.255.0", "192.0.2.1", "198.51.100.1", "198.51.100.2", "LAN"},
-                         {Box(form, "PlaceName"), Box(form, "IPAddress"), Box(form, "SubnetMark"), Box(form, "DefaultGateway"), Box(form, "PreferredDNS"), Box(form, "StandbyDNS"), Box(form, "Adapters")})
+            Assert.Equal({"office", "LAN"}, {Box(form, "PlaceName"), Box(form, "Adapters")})
+            Assert.Equal({"192.0.2.50", "255.255.255.0", "192.0.2.1", "198.51.100.1", "198.51.100.2"}, Shown(form))
             Assert.False(Ctl(Of CheckBox)(form, "DHCPIP").Checked)
             ClickRow(list, 1)
             Assert.Equal({"", "", "", "WLAN"}, {Box(form, "IPAddress"), Box(form, "SubnetMark"), Box(form, "DefaultGateway"), Box(form, "Adapters")})

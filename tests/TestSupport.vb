@@ -47,6 +47,20 @@ Module TestSupport
         Return Ctl(Of Control)(form, name).Text
     End Function
 
+    Sub Fill(ByVal form As Form, ByVal name As String, ByVal ip As String, ByVal mask As String, ByVal gateway As String, ByVal dns1 As String, ByVal dns2 As String)
+        Ctl(Of TextBox)(form, "PlaceName").Text = name
+        Ctl(Of TextBox)(form, "IPAddress").Text = ip
+        Ctl(Of TextBox)(form, "SubnetMark").Text = mask
+        Ctl(Of TextBox)(form, "DefaultGateway").Text = gateway
+        Ctl(Of TextBox)(form, "PreferredDNS").Text = dns1
+        Ctl(Of TextBox)(form, "StandbyDNS").Text = dns2
+    End Sub
+
+    ''' <summary>The boxes IP, mask, gateway, DNS1 and DNS2.</summary>
+    Function Shown(ByVal form As Form) As String()
+        Return {Box(form, "IPAddress"), Box(form, "SubnetMark"), Box(form, "DefaultGateway"), Box(form, "PreferredDNS"), Box(form, "StandbyDNS")}
+    End Function
+
     ''' <summary>Runs the action and returns the text of each message box it shows, closing each.</summary>
     Function Messages(ByVal action As Action) As List(Of String)
         Dim seen As New List(Of String)
