@@ -61,11 +61,12 @@ Public Class Nwmi
                 ' This step runs in both modes, so dns1 and dns2 are applied even after enabling
                 ' DHCP.
                 inPar = mo.GetMethodParameters("SetDNSServerSearchOrder")
-                ' Two slots: dns1 is the preferred server and dns2 the alternate.
+                ' Two slots: dns1 is the preferred server and dns2 the alternate. An empty one is
+                ' left out, as WMI refuses the whole list for it.
                 Dim cmdns(1) As String
                 cmdns.SetValue(dns1, 0)
                 cmdns.SetValue(dns2, 1)
-                inPar("DNSServerSearchOrder") = cmdns
+                inPar("DNSServerSearchOrder") = Array.FindAll(cmdns, Function(s) s <> "")
                 outPar = mo.InvokeMethod("SetDNSServerSearchOrder", inPar, mip)
             End If
         Next

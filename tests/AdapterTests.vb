@@ -46,7 +46,7 @@ Public Class AdapterTests
             Ctl(Of ComboBox)(form, "Adapters").SelectedIndex = 0
             Ctl(Of CheckBox)(form, "DHCPIP").Checked = True
             Ctl(Of TextBox)(form, "PreferredDNS").Text = "198.51.100.9"
-            Ctl(Of TextBox)(form, "StandbyDNS").Text = ""
+            Ctl(Of TextBox)(form, "StandbyDNS").Text = "" ' left out of the list: WMI refuses an empty entry
             Assert.Equal({"设置完成"}, Messages(Sub() Ctl(Of Button)(form, "Apply").PerformClick()))
         End Using
         Dim lan = Current("LAN")

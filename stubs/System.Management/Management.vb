@@ -39,7 +39,7 @@ Public Class ManagementBaseObject
     End Sub
 
     ' A String() comes back from <Value> children, "true"/"false" as Boolean, Nothing when absent.
-    ' A set value is stored as a copy, so a caller may reuse its array.
+    ' A set value is stored as a copy, so a caller may reuse its array; an empty array as absent.
     Default Public Property Item(ByVal propertyName As String) As Object
         Get
             Dim e As XElement = Find(propertyName)
@@ -52,7 +52,7 @@ Public Class ManagementBaseObject
         Set(ByVal value As Object)
             Dim e As XElement = Find(propertyName)
             If e IsNot Nothing Then e.Remove()
-            If value Is Nothing Then Return
+            If value Is Nothing OrElse (TypeOf value Is Array AndAlso CType(value, Array).Length = 0) Then Return
             If TypeOf value Is Array Then
                 data.Add(New XElement(propertyName, CType(value, Array).Cast(Of Object)().Select(Function(v) New XElement("Value", v))))
             Else
@@ -81,6 +81,7 @@ Public Class ManagementObject
     End Function
 
     Public Function InvokeMethod(ByVal methodName As String, ByVal inParameters As ManagementBaseObject, ByVal options As InvokeMethodOptions) As ManagementBaseObject
+        Dim code As Integer = 0
         Select Case methodName
             Case "EnableStatic"
                 Me("IPAddress") = inParameters("IPAddress")
@@ -91,11 +92,17 @@ Public Class ManagementObject
             Case "EnableDHCP"
                 Me("DHCPEnabled") = True
             Case "SetDNSServerSearchOrder"
-                Me("DNSServerSearchOrder") = inParameters("DNSServerSearchOrder")
+                ' As WMI does, a list with an entry that is no IP address is refused (70) and changes nothing.
+                Dim servers() As String = inParameters("DNSServerSearchOrder")
+                If servers IsNot Nothing AndAlso Not servers.All(Function(s) Net.IPAddress.TryParse(s, Nothing)) Then
+                    code = 70
+                Else
+                    Me("DNSServerSearchOrder") = servers
+                End If
         End Select
         data.Document.Save(file)
         Dim result As New ManagementBaseObject(New XElement(methodName))
-        result("ReturnValue") = 0
+        result("ReturnValue") = code
         Return result
     End Function
 End Class
