@@ -80,39 +80,39 @@ Public Class MAIN
         Dim item As ListViewItem
         ' A profile cannot be saved without an adapter. This check runs before any other field is
         ' checked.
-        If Adapters.Text.ToString = "" Then
+        If Adapters.Text = "" Then
             MessageBox.Show("请选择需要配置的网卡", "保存环境信息", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            str(6) = Adapters.Text.ToString
+            str(6) = Adapters.Text
             If PlaceName.Text <> "" Then
-                str(0) = PlaceName.Text.ToString
+                str(0) = PlaceName.Text
                 If DHCPIP.Checked = True Then
                     ' The literal "dhcp" in the IP column marks a DHCP profile. readSet checks for
                     ' it to tick DHCPIP again, so mask and gateway stay empty here.
                     str(1) = "dhcp"
                 Else
 
-                    If IPAddress.Text.ToString <> "" Then
-                        str(1) = IPAddress.Text.ToString
+                    If IPAddress.Text <> "" Then
+                        str(1) = IPAddress.Text
                     Else
                         MessageBox.Show("IP地址不能为空", "保存环境信息", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
 
                     End If
 
-                    If SubnetMark.Text.ToString <> "" Then
-                        str(2) = SubnetMark.Text.ToString
+                    If SubnetMark.Text <> "" Then
+                        str(2) = SubnetMark.Text
                     Else
                         MessageBox.Show("子网掩码不能为空", "保存环境信息", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
                     End If
-                    str(3) = DefaultGateway.Text.ToString
+                    str(3) = DefaultGateway.Text
                 End If
                 ' The preferred DNS is required for DHCP profiles too. The standby DNS may be
                 ' empty.
-                If PreferredDNS.Text.ToString <> "" Then
-                    str(4) = PreferredDNS.Text.ToString
-                    str(5) = StandbyDNS.Text.ToString
+                If PreferredDNS.Text <> "" Then
+                    str(4) = PreferredDNS.Text
+                    str(5) = StandbyDNS.Text
                 Else
 
                     MessageBox.Show("DNS不能为空", "保存环境信息", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -158,13 +158,13 @@ Public Class MAIN
             For i = i To HList.Items.Count - 1
                 ' The seven keys per row follow the column order 0 to 6, the same order readConfig
                 ' expects when it splits an entry.
-                x.writeString("环境名称", HList.Items.Item(i).Text.ToString)
-                x.writeString("IP地址", HList.Items.Item(i).SubItems(1).Text.ToString)
-                x.writeString("子网掩码", HList.Items.Item(i).SubItems(2).Text.ToString)
-                x.writeString("默认网关", HList.Items.Item(i).SubItems(3).Text.ToString)
-                x.writeString("DNS1", HList.Items.Item(i).SubItems(4).Text.ToString)
-                x.writeString("DNS2", HList.Items.Item(i).SubItems(5).Text.ToString)
-                x.writeString("网卡", HList.Items.Item(i).SubItems(6).Text.ToString)
+                x.writeString("环境名称", HList.Items.Item(i).Text)
+                x.writeString("IP地址", HList.Items.Item(i).SubItems(1).Text)
+                x.writeString("子网掩码", HList.Items.Item(i).SubItems(2).Text)
+                x.writeString("默认网关", HList.Items.Item(i).SubItems(3).Text)
+                x.writeString("DNS1", HList.Items.Item(i).SubItems(4).Text)
+                x.writeString("DNS2", HList.Items.Item(i).SubItems(5).Text)
+                x.writeString("网卡", HList.Items.Item(i).SubItems(6).Text)
 
             Next
 
@@ -226,7 +226,7 @@ Public Class MAIN
         readSet()
         Dim SIP As New Nwmi
         SIP.SetIP(IPAddress.Text, SubnetMark.Text, DefaultGateway.Text, PreferredDNS.Text, StandbyDNS.Text, Adapters.Text, DHCPIP.Checked)
-        MessageBox.Show("设置完成,当前正使用 " & PlaceName.Text.ToString() & " 环境方案", "设置网络信息", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show("设置完成,当前正使用 " & PlaceName.Text & " 环境方案", "设置网络信息", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
 
     End Sub

@@ -5,8 +5,8 @@ Public Class xmlControl
     ''' Both fields start as the executable's path. While xmlpath still equals filePath, the file
     ''' name has not been resolved yet.
     ''' </summary>
-    Private filePath As String = System.Reflection.Assembly.GetExecutingAssembly().Location.ToString
-    Private xmlpath As String = System.Reflection.Assembly.GetExecutingAssembly().Location.ToString
+    Private filePath As String = System.Reflection.Assembly.GetExecutingAssembly().Location
+    Private xmlpath As String = System.Reflection.Assembly.GetExecutingAssembly().Location
     Private xw As XmlTextWriter
     Private xr As XmlTextReader
     Private f_name As String
@@ -47,7 +47,7 @@ Public Class xmlControl
         If writestatus = False Then
             ' The writer creates the file anew, so each session from open to close replaces
             ' everything saved before. Every element written goes under the root Info element.
-            xw = New XmlTextWriter(xmlpath.ToString, System.Text.Encoding.UTF8)
+            xw = New XmlTextWriter(xmlpath, System.Text.Encoding.UTF8)
             xw.Formatting = Formatting.Indented
             xw.WriteStartDocument()
             xw.WriteComment("this is lansator application config file")
