@@ -154,8 +154,7 @@ Public Class MAIN
         Dim x As New xmlControl("config.xml")
         If HList.Items.Count > 0 Then
 
-            Dim i As Integer = 0
-            For i = i To HList.Items.Count - 1
+            For i As Integer = 0 To HList.Items.Count - 1
                 ' The seven keys per row follow the column order 0 to 6, the same order readConfig
                 ' expects when it splits an entry.
                 x.writeString("环境名称", HList.Items.Item(i).Text)
@@ -190,8 +189,7 @@ Public Class MAIN
         ' Clearing first means a second load replaces the rows instead of adding them again.
         HList.Items.Clear()
         If xlist.Count > 0 Then
-            Dim i As Integer = 0
-            For i = i To xlist.Count - 1
+            For i As Integer = 0 To xlist.Count - 1
                 ' Each entry is split on commas into column order, so a value that contains a
                 ' comma moves the later fields into the wrong columns.
                 Dim s() As String = Regex.Split(xlist.Item(i).ToString, ",")

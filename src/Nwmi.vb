@@ -19,8 +19,8 @@ Public Class Nwmi
                     ' Captions have the form "[index] description". Only the text after the first
                     ' "] " is listed and later matched. A caption without "] " throws here, and
                     ' the catch ends the listing early.
-                    Dim adapter() As String = (Split(CStr(mo("caption")), "] "))
-                    Dim v As Integer = list.Items.Add(adapter(1))
+                    Dim adapter() As String = Split(CStr(mo("caption")), "] ")
+                    list.Items.Add(adapter(1))
                 End If
             Next
             ' An adapter is preselected only when it is the sole one; with several, the user must
@@ -34,7 +34,7 @@ Public Class Nwmi
 
     Public Sub SetIP(ByVal ipaddr As String, ByVal Nmask As String, ByVal Gateway As String, ByVal dns1 As String, ByVal dns2 As String, ByVal adapater As String, ByVal dhcpIP As Boolean)
         For Each mo As ManagementObject In moc
-            Dim caption() As String = (Split(CStr(mo("caption")), "] "))
+            Dim caption() As String = Split(CStr(mo("caption")), "] ")
             ' Every adapter with a matching description is changed, not only the first. A caption
             ' without "] " throws out of this method.
             If caption(1) = adapater Then
@@ -75,7 +75,7 @@ Public Class Nwmi
     Public Sub Getip(ByVal adapater As String, ByVal ipbox As TextBox, ByVal nmarkbox As TextBox, ByVal Gatewaybox As TextBox, ByVal dns1box As TextBox, ByVal dns2box As TextBox, ByVal dhcpip As CheckBox)
         Try
             For Each mo As ManagementObject In moc
-                Dim caption() As String = (Split(CStr(mo("caption")), "] "))
+                Dim caption() As String = Split(CStr(mo("caption")), "] ")
                 If caption(1) = adapater Then
                     ' Only the first address and mask are shown, although an adapter may report
                     ' several.
